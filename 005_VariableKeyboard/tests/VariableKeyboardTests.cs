@@ -1,0 +1,84 @@
+using System.Collections.Generic;
+using System.Windows.Forms;
+using MRP2.Script;
+using VariableKeyboard;
+using Xunit;
+using Plugin = VariableKeyboard.VariableKeyboard;
+
+public class VariableKeyboardTests
+{
+    private readonly Plugin plugin = new Plugin();
+
+    public VariableKeyboardTests()
+    {
+        Plugin.keyboardVariables.Clear();
+        Plugin.LogText = "";
+    }
+
+    private static void Add(string name, KeyboardVariable.KeyboardVariableValue value, KeyboardVariable.FindMethods method)
+    {
+        Plugin.keyboardVariables.Add(new KeyboardVariable(name, value, method));
+    }
+
+    private string Play(string text, Events kind = Events.Keyboard)
+    {
+        var item = new ScriptItem { EventType = kind, EventParameter = text };
+        Assert.False(plugin.OnPlayEventProcess(0, ref item));
+        return item.EventParameter;
+    }
+
+    [Fact]
+    public void PlaybackReplacesByEachFindMethodAndLogsIt()
+    {
+        Add("NAME", new KeyboardVariable.IntegerValue(5, 1), KeyboardVariable.FindMethods.Contains);
+        Add("whole", new KeyboardVariable.StringValue("W"), KeyboardVariable.FindMethods.Whole);
+        Add(@"\d{3}", new KeyboardVariable.StringValue("N"), KeyboardVariable.FindMethods.RegularExpression);
+
+        Assert.Equal("hi 5 and 5", Play("hi NAME and NAME"));
+        Assert.Equal("hi 6", Play("hi NAME", Events.KeyboardSupplement));
+        Assert.Equal("W", Play("whole"));
+        Assert.Equal("a whole", Play("a whole"));
+        Assert.Equal("N-N", Play("123-456"));
+        Assert.Equal("NAME", Play("NAME", Events.KeyDown));
+        string nl = System.Environment.NewLine;
+        Assert.StartsWith("Replaced variable NAME with value \"5\" at event 0" + nl + "Replaced variable NAME with value \"6\" at event 0" + nl, Plugin.LogText);
+    }
+
+    [Fact]
+    public void RestoreDefaultValuesMenuResetsTheVariables()
+    {
+        Add("NAME", new KeyboardVariable.IntegerValue(5, -2), KeyboardVariable.FindMethods.Contains);
+        Play("NAME");
+        Assert.Equal("3", Play("NAME"));
+
+        Modal.OnNext(box => Modal.Press(box, "OK"));
+        ToolStripItem restore = plugin.OnPluginCreateToolStripMenuItem().DropDownItems[0];
+        Assert.Equal(Keys.Control | Keys.Shift | Keys.D, ((ToolStripMenuItem)restore).ShortcutKeys);
+        restore.PerformClick();
+        Assert.Equal("5", Play("NAME"));
+    }
+
+    [Fact]
+    public void CreateVariableAddsOneAndRefusesAnEmptyOrUsedName()
+    {
+        var dialog = new SettingsDialog();
+        dialog.Variables_DataGridView.DataSource = Plugin.keyboardVariables;
+        dialog.Show();
+        var refused = new List<string>();
+        Button create = Modal.Find<Button>(dialog, "Create_Button");
+
+        Modal.OnNext(box => { refused.Add(box.Text); box.Close(); });
+        create.PerformClick();
+        Modal.Find<TextBox>(dialog, "VariableName_Text").Text = "X";
+        Modal.Find<TextBox>(dialog, "VariableValue_TextBox").Text = "typed";
+        create.PerformClick();
+        Modal.OnNext(box => { refused.Add(box.Text); box.Close(); });
+        create.PerformClick();
+        Assert.Equal("X", (string)dialog.Variables_DataGridView.Rows[0].Cells["Name"].Value);
+        dialog.Close();
+
+        Assert.Equal(new[] { "Empty variable name", "Variable already exists" }, refused);
+        Assert.Single(Plugin.keyboardVariables);
+        Assert.Equal("typed", Plugin.keyboardVariables[0].Value.ToString());
+    }
+}
