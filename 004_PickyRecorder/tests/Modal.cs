@@ -11,7 +11,7 @@ static class Modal
         var timer = new Timer { Interval = 50 };
         timer.Tick += (s, e) =>
         {
-            Form form = Application.OpenForms.Cast<Form>().FirstOrDefault(f => f.Modal);
+            Form form = Application.OpenForms.Cast<Form>().LastOrDefault(f => f.Modal);
             if (form == null) return;
             timer.Dispose();
             act(form);
