@@ -116,6 +116,7 @@ Public Class Form1Tests
     <Fact>
     Public Sub SettingsAreSavedAndLoadWithWindowsWritesTheRunValue()
         Dim run As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
+        Dim before As Object = run.GetValue("MRPlay")
         Start()
         OnNext(Sub(dialog)
                    Dim s As MRPlay.Settings = CType(dialog, MRPlay.Settings)
@@ -130,7 +131,7 @@ Public Class Form1Tests
         Assert.Equal(Application.ExecutablePath & " -minimize", run.GetValue("MRPlay"))
 
         Settings.LoadW = False
-        run.DeleteValue("MRPlay")
+        If before Is Nothing Then run.DeleteValue("MRPlay") Else run.SetValue("MRPlay", before)
     End Sub
 
     <Fact>
