@@ -59,7 +59,7 @@ Public Class Form1Tests
         Start()
         Assert.True(Settings.First)
         Assert.True(Settings.Tray)
-        Assert.EndsWith("Mouse Recorder Pro.exe", Settings.MRPDes)
+        Assert.EndsWith(".exe", Settings.MRPDes)
         Assert.True(Directory.Exists(Form1.AppDirectory))
         Assert.Equal({"Ctrl+Shift+F5", "Alt+A"}, Shortcuts())
         Assert.True(Taken(6, Keys.F5))

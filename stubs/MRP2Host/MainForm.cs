@@ -102,7 +102,7 @@ namespace MRP2Host
 
         private void Play()
         {
-            Show("Play");
+            Print("Play");
             foreach (Plugin p in EnabledPlugins()) p.OnScriptPlay(0);
             for (int i = 0; i < script.Items.Count; i++)
             {
@@ -110,7 +110,7 @@ namespace MRP2Host
                 bool dropped = false;
                 foreach (Plugin p in EnabledPlugins())
                     if (dropped = p.OnPlayEventProcess(i, ref item)) break;
-                if (!dropped) Show(i, item);
+                if (!dropped) Print(i, item);
             }
             foreach (Plugin p in EnabledPlugins()) p.OnScriptStop(0);
         }
@@ -118,7 +118,7 @@ namespace MRP2Host
         /// <summary>The events loaded at start stand for the input captured while recording.</summary>
         private void Record()
         {
-            Show("Record");
+            Print("Record");
             foreach (Plugin p in EnabledPlugins()) p.OnRecordStart();
             script.Items.Clear();
             foreach (ScriptItem input in captured)
@@ -130,15 +130,15 @@ namespace MRP2Host
                 if (!dropped) script.Items.Add(item);
             }
             foreach (Plugin p in EnabledPlugins()) p.OnRecordStop();
-            for (int i = 0; i < script.Items.Count; i++) Show(i, script.Items[i]);
+            for (int i = 0; i < script.Items.Count; i++) Print(i, script.Items[i]);
         }
 
-        private void Show(int index, ScriptItem item)
+        private void Print(int index, ScriptItem item)
         {
-            Show(index + "\t" + item.EventType + "\t" + item.EventParameter);
+            Print(index + "\t" + item.EventType + "\t" + item.EventParameter);
         }
 
-        private void Show(string line)
+        private void Print(string line)
         {
             events.Items.Add(line);
             Console.WriteLine(line);
