@@ -95,41 +95,38 @@ namespace MRP2Host
             }
         }
 
-        private IEnumerable<Plugin> EnabledPlugins()
-        {
-            return plugins.FindAll(p => !p.Disabled);
-        }
-
         private void Play()
         {
             Print("Play");
-            foreach (Plugin p in EnabledPlugins()) p.OnScriptPlay(0);
+            List<Plugin> enabled = plugins.FindAll(p => !p.Disabled);
+            foreach (Plugin p in enabled) p.OnScriptPlay(0);
             for (int i = 0; i < script.Items.Count; i++)
             {
                 ScriptItem item = script.Items[i];
                 bool dropped = false;
-                foreach (Plugin p in EnabledPlugins())
+                foreach (Plugin p in enabled)
                     if (dropped = p.OnPlayEventProcess(i, ref item)) break;
                 if (!dropped) Print(i, item);
             }
-            foreach (Plugin p in EnabledPlugins()) p.OnScriptStop(0);
+            foreach (Plugin p in enabled) p.OnScriptStop(0);
         }
 
         /// <summary>The events loaded at start stand for the input captured while recording.</summary>
         private void Record()
         {
             Print("Record");
-            foreach (Plugin p in EnabledPlugins()) p.OnRecordStart();
+            List<Plugin> enabled = plugins.FindAll(p => !p.Disabled);
+            foreach (Plugin p in enabled) p.OnRecordStart();
             script.Items.Clear();
             foreach (ScriptItem input in captured)
             {
                 ScriptItem item = input;
                 bool dropped = false;
-                foreach (Plugin p in EnabledPlugins())
+                foreach (Plugin p in enabled)
                     if (dropped = p.OnRecordEventProcess(ref item)) break;
                 if (!dropped) script.Items.Add(item);
             }
-            foreach (Plugin p in EnabledPlugins()) p.OnRecordStop();
+            foreach (Plugin p in enabled) p.OnRecordStop();
             for (int i = 0; i < script.Items.Count; i++) Print(i, script.Items[i]);
         }
 
