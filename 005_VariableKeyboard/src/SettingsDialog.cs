@@ -443,9 +443,9 @@ namespace VariableKeyboard
         {
             foreach (DataGridViewRow row in Variables_DataGridView.SelectedRows)
             {
-                // On a grid bound to the BindingList, removing a row also removes that variable
-                // from the shared list.
-                Variables_DataGridView.Rows.RemoveAt(row.Index);
+                // Removing the variable from the shared BindingList also drops its row from the
+                // bound grid.
+                VariableKeyboard.keyboardVariables.Remove((KeyboardVariable)row.DataBoundItem);
             }
         }
 

@@ -11,7 +11,8 @@ public class VariableKeyboardTests
 
     public VariableKeyboardTests()
     {
-        Plugin.keyboardVariables.Clear();
+        // A fresh list each test: a closed dialog's grid stays bound to the list it was given.
+        Plugin.keyboardVariables = new System.ComponentModel.BindingList<KeyboardVariable>();
         Plugin.LogText = "";
     }
 
@@ -80,5 +81,23 @@ public class VariableKeyboardTests
         Assert.Equal(new[] { "Empty variable name", "Variable already exists" }, refused);
         Assert.Single(Plugin.keyboardVariables);
         Assert.Equal("typed", Plugin.keyboardVariables[0].Value.ToString());
+    }
+
+    [Fact]
+    public void RemoveSelectedTakesTheVariableOutOfPlay()
+    {
+        Add("NAME", new KeyboardVariable.IntegerValue(5, 1), KeyboardVariable.FindMethods.Contains);
+        Add("h[a-z]", new KeyboardVariable.StringValue("Hello"), KeyboardVariable.FindMethods.RegularExpression);
+        var dialog = new SettingsDialog();
+        dialog.Variables_DataGridView.DataSource = Plugin.keyboardVariables;
+        dialog.Show();
+        dialog.Variables_DataGridView.ClearSelection();
+        dialog.Variables_DataGridView.Rows[1].Selected = true;
+
+        dialog.Variables_DataGridView.ContextMenuStrip.Items["deleteSelectedToolStripMenuItem"].PerformClick();
+        dialog.Close();
+
+        Assert.Equal("NAME", Assert.Single(Plugin.keyboardVariables).Name);
+        Assert.Equal("hi 5", Play("hi NAME"));
     }
 }
