@@ -82,7 +82,7 @@ namespace PickyRecorder
                 FilteredRecordEvents = dialog.FilteredRecordEvents;
                 FilteredPlayEvents = dialog.FilteredPlayEvents;
             }
-            
+            dialog.Dispose();
         }
 
         public override bool OnRecordEventProcess(ref ScriptItem ev)

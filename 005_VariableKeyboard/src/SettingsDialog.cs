@@ -244,14 +244,14 @@ namespace VariableKeyboard
             // 
             this.IncreaseValue_NumericUpDown.Location = new System.Drawing.Point(111, 68);
             this.IncreaseValue_NumericUpDown.Maximum = new decimal(new int[] {
-            -159383553,
-            46653770,
-            5421,
+            2147483647,
+            0,
+            0,
             0});
             this.IncreaseValue_NumericUpDown.Minimum = new decimal(new int[] {
-            -159383553,
-            46653770,
-            5421,
+            2147483647,
+            0,
+            0,
             -2147483648});
             this.IncreaseValue_NumericUpDown.Name = "IncreaseValue_NumericUpDown";
             this.IncreaseValue_NumericUpDown.Size = new System.Drawing.Size(97, 20);

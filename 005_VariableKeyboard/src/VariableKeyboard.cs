@@ -162,6 +162,8 @@ namespace VariableKeyboard
             // An empty log leaves the window's placeholder text in place.
             if (LogText.Length > 0) dialog.ReplaceLog_TextBox.Text = LogText;
             dialog.ShowDialog();
+            dialog.Variables_DataGridView.DataSource = null;
+            dialog.Dispose();
         }
         public override void OnPluginClose()
         {

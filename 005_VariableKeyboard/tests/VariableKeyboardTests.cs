@@ -1,4 +1,5 @@
 using System.Collections.Generic;
+using System.Linq;
 using System.Windows.Forms;
 using MRP2.Script;
 using VariableKeyboard;
@@ -76,11 +77,18 @@ public class VariableKeyboardTests
         Modal.OnNext(box => { refused.Add(box.Text); box.Close(); });
         create.PerformClick();
         Assert.Equal("X", (string)dialog.Variables_DataGridView.Rows[0].Cells["Name"].Value);
+        Modal.Find<ComboBox>(dialog, "VariableType_ComboBox").SelectedIndex = 1;
+        Modal.Find<TextBox>(dialog, "VariableName_Text").Text = "N";
+        TextBox increment = Modal.Find<NumericUpDown>(dialog, "IncreaseValue_NumericUpDown").Controls.OfType<TextBox>().Single();
+        increment.Clear();
+        increment.Text = "3000000000";
+        create.PerformClick();
         dialog.Close();
 
         Assert.Equal(new[] { "Empty variable name", "Variable already exists" }, refused);
-        Assert.Single(Plugin.keyboardVariables);
+        Assert.Equal(2, Plugin.keyboardVariables.Count);
         Assert.Equal("typed", Plugin.keyboardVariables[0].Value.ToString());
+        Assert.Equal(int.MaxValue, ((KeyboardVariable.IntegerValue)Plugin.keyboardVariables[1].Value).IncrementValue);
     }
 
     [Fact]
