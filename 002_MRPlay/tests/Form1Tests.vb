@@ -128,6 +128,8 @@ Public Class Form1Tests
         Main.Button3.PerformClick()
         Assert.Equal("/opt/recorder.exe", Settings.MRPDes)
         Assert.True(Settings.LoadW)
+        ' Opened anew: under mono an older handle misses what a handle that was closed since wrote.
+        run = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
         Assert.Equal(Application.ExecutablePath & " -minimize", run.GetValue("MRPlay"))
 
         Settings.LoadW = False
