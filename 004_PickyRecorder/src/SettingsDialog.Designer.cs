@@ -151,7 +151,7 @@ namespace PickyRecorder
             this.FilteredEventsType.Name = "FilteredEventsType";
             this.FilteredEventsType.Size = new System.Drawing.Size(121, 21);
             this.FilteredEventsType.TabIndex = 2;
-            this.FilteredEventsType.SelectedIndexChanged += new System.EventHandler(this.FilteredEvents_SelectedIndexChanged);
+            this.FilteredEventsType.SelectedIndexChanged += new System.EventHandler(this.FilteredEventsType_SelectedIndexChanged);
             // 
             // label1
             // 

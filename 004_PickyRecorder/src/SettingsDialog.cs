@@ -69,7 +69,7 @@ namespace PickyRecorder
             }
         }
 
-        private void FilteredEvents_SelectedIndexChanged(object sender, EventArgs e)
+        private void FilteredEventsType_SelectedIndexChanged(object sender, EventArgs e)
         {
             this.UpdateFilteredCheckboxes();
         }
