@@ -174,8 +174,6 @@ namespace VariableKeyboard
 
         private string RegexStringReplacer(string str, string value, string pattern)
         {
-            string cpy = str;
-
             MatchCollection matches = Regex.Matches(str, pattern);
             // Works from the last match back to the first, so each earlier match's Index is still
             // correct after later text changes length. For example, "a1b1" with pattern "1" and
@@ -183,10 +181,10 @@ namespace VariableKeyboard
             for (int i = matches.Count - 1; i >= 0; i--)
             {
                 Match match = matches[i];
-                cpy = cpy.Remove(match.Index, match.Length);
-                cpy = cpy.Insert(match.Index, value);
+                str = str.Remove(match.Index, match.Length);
+                str = str.Insert(match.Index, value);
             }
-            return cpy;
+            return str;
         }
         private bool RegexContains(string str, string pattern)
         {
